@@ -1,0 +1,17 @@
+Partial Public Class frmAbout
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+    Private Sub frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        lblName.Text = Application.ProductName
+        lblVersion.Text = "Version " & Application.ProductVersion
+    End Sub
+End Class
