@@ -15,7 +15,7 @@ Public Class clsConfiguration
     ''' <summary>Maps each testing status text to the index of its icon in ImageList1.</summary>
     Public TestingValues As New Hashtable
 
-    Private strConfigFile As String = Path.Combine(Application.StartupPath, "qtcconfig.xml")
+    Private strConfigFile As String = Path.Combine(Path.GetDirectoryName(GetType(clsConfiguration).Assembly.Location), "qtcconfig.xml")
 
     Public Sub LoadConfiguration()
 

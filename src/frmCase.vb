@@ -1250,7 +1250,7 @@ Public Class frmCase
         End If
 
         ' This filter replaces the one set in the designer.
-        Me.ofdImport.Filter = "VB Files (*.vb;*.vbp;*.asp;.vbs)|*.vb;*.vbp;*.asp;.vbs|C#/CPP Files (*.cs;*.cpp)|*.cs;*.cpp|PHP Files (*.php;*.inc)|*.php;*.inc|FoxPro Files (*.prg)|*.prg|Java Files (*.java;*.js)|*.java;*.js|Script Files (*.awk;*.sh;*.pl)|*.awk;*.sh;*.pl"
+        Me.ofdImport.Filter = "VB Files (*.vb;*.vbp;*.asp;*.vbs)|*.vb;*.vbp;*.asp;*.vbs|C#/CPP Files (*.cs;*.cpp)|*.cs;*.cpp|PHP Files (*.php;*.inc)|*.php;*.inc|FoxPro Files (*.prg)|*.prg|Java Files (*.java;*.js)|*.java;*.js|Script Files (*.awk;*.sh;*.pl)|*.awk;*.sh;*.pl"
         Me.ofdImport.Multiselect = False
 
         Me.ofdImport.ShowDialog()
