@@ -342,6 +342,18 @@ Public Class CaseEditorTests
     End Sub
 
     <Fact>
+    Public Sub AReportOfAnUnsavedDocumentAsksToSaveFirst()
+        Dim oForm As QTC.frmCase = ShowNewDocument(1)
+        Dim oAnswers As New DialogAnswers(DialogAnswers.Click("No"))
+
+        oForm.MenuItem11.PerformClick()
+        oAnswers.Dispose()
+
+        Assert.Equal({"Reporting Error"}, oAnswers.Captions)
+        Assert.Equal("QTC - *NEW", oForm.Text)
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsItsDialog()
         Dim oAnswers As New DialogAnswers(DialogAnswers.Click("OK"))
         ShowEditor().MenuItem10.PerformClick()
