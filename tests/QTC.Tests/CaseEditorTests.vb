@@ -168,12 +168,8 @@ Public Class CaseEditorTests
     <Fact>
     Public Sub ClosingAChangedDocumentAsksToSave()
         Dim oForm As QTC.frmCase = ShowNewDocument(1)
-        Dim oAnswers As New DialogAnswers(DialogAnswers.Click("No"))
 
-        oForm.MenuItem6.PerformClick()
-        oAnswers.Dispose()
-
-        Assert.Equal({"File Not Saved"}, oAnswers.Captions)
+        Assert.Equal({"File Not Saved"}, DialogAnswers.Captured(AddressOf oForm.MenuItem6.PerformClick, DialogAnswers.Click("No")))
         Assert.False(oForm.Visible)
     End Sub
 
@@ -302,10 +298,7 @@ Public Class CaseEditorTests
         Dim strSource As String = Path.Combine(strFolder, "login.vbs")
         File.WriteAllLines(strSource, {"' TESTCASE: Login works", "' owner: ann", "Dim x ' Description: Log in", "' DESIREDRESULTS: Logged in", "' TestCase: Logout works"})
         Dim oForm As QTC.frmCase = ShowEditor()
-        Dim oAnswers As New DialogAnswers(DialogAnswers.Click("OK"))
-        oForm.MenuItem25.PerformClick()
-        oAnswers.Dispose()
-        Assert.Equal({"No case open"}, oAnswers.Captions)
+        Assert.Equal({"No case open"}, DialogAnswers.Captured(AddressOf oForm.MenuItem25.PerformClick, DialogAnswers.Click("OK")))
 
         oForm.MenuItem13.PerformClick()
         Using New DialogAnswers(DialogAnswers.ChooseFile(strSource))
@@ -344,22 +337,14 @@ Public Class CaseEditorTests
     <Fact>
     Public Sub AReportOfAnUnsavedDocumentAsksToSaveFirst()
         Dim oForm As QTC.frmCase = ShowNewDocument(1)
-        Dim oAnswers As New DialogAnswers(DialogAnswers.Click("No"))
 
-        oForm.MenuItem11.PerformClick()
-        oAnswers.Dispose()
-
-        Assert.Equal({"Reporting Error"}, oAnswers.Captions)
+        Assert.Equal({"Reporting Error"}, DialogAnswers.Captured(AddressOf oForm.MenuItem11.PerformClick, DialogAnswers.Click("No")))
         Assert.Equal("QTC - *NEW", oForm.Text)
     End Sub
 
     <Fact>
     Public Sub AboutShowsItsDialog()
-        Dim oAnswers As New DialogAnswers(DialogAnswers.Click("OK"))
-        ShowEditor().MenuItem10.PerformClick()
-        oAnswers.Dispose()
-
-        Assert.Equal({"About QTC"}, oAnswers.Captions)
+        Assert.Equal({"About QTC"}, DialogAnswers.Captured(AddressOf ShowEditor().MenuItem10.PerformClick, DialogAnswers.Click("OK")))
     End Sub
 
     <Fact>

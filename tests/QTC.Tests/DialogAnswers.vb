@@ -17,6 +17,14 @@ Friend Class DialogAnswers
         oTimer.Start()
     End Sub
 
+    ''' <summary>Runs oAction with its dialogs answered in order, and returns their titles.</summary>
+    Public Shared Function Captured(ByVal oAction As Action, ByVal ParamArray oAnswers() As Action(Of Form)) As String()
+        Using oDialogs As New DialogAnswers(oAnswers)
+            oAction()
+            Return oDialogs.Captions.ToArray()
+        End Using
+    End Function
+
     ''' <summary>Clicks the button whose text, without its mnemonic, is strText.</summary>
     Public Shared Function Click(ByVal strText As String) As Action(Of Form)
         Return Sub(oForm) FindButton(oForm, strText).PerformClick()
