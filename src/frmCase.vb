@@ -69,9 +69,9 @@ Public Class frmCase
         Call clsConfig.LoadConfiguration()
         Me.tabEntry.Enabled = False
 
-        ' "SAVELAST" and "NEW" are configuration keywords, not paths. Only a real path is opened
-        ' at start.
-        If Me.clsConfig.LoadFile.Trim <> "" And Me.clsConfig.LoadFile <> "SAVELAST" And Me.clsConfig.LoadFile <> "NEW" Then
+        ' "SAVELAST" and "NEW" are configuration keywords, not paths. Only a real path to a file that
+        ' still exists is opened at start.
+        If Me.clsConfig.LoadFile.Trim <> "" And Me.clsConfig.LoadFile <> "SAVELAST" And Me.clsConfig.LoadFile <> "NEW" And File.Exists(Me.clsConfig.LoadFile) Then
 
             Me.strActiveFile = Me.clsConfig.LoadFile
 
@@ -110,6 +110,16 @@ Public Class frmCase
     End Sub
 
     Private Sub btnNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNew.Click
+
+        If Me.bEntryChanged And Me.lvCases.Items.Count > 0 Then
+
+            If MessageBox.Show("Entry has changed, save changes?", "Save Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+
+                Me.btnSave_Click(sender, e)
+
+            End If
+
+        End If
 
         ' AddNewNode saves to the working copy, so LoadFile can rebuild the list from it.
         AddNewNode(Me.strLoadedXML)
@@ -527,7 +537,19 @@ Public Class frmCase
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        Me.ofdMain.ShowDialog()
+        If Me.bModified Then
+
+            If MessageBox.Show("File has been changed, would you like to save it first?", "File Not Saved", MessageBoxButtons.YesNo) = DialogResult.Yes Then
+
+                Me.MenuItem3_Click(sender, e)
+
+                If Me.bModified Then Exit Sub
+
+            End If
+
+        End If
+
+        If Me.ofdMain.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         If Me.ofdMain.FileName <> "" Then
 
@@ -584,7 +606,7 @@ Public Class frmCase
 
         If Me.strLoadedXML = "" Then Exit Sub
 
-        Me.sfdMain.ShowDialog()
+        If Me.sfdMain.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         If Me.sfdMain.FileName <> "" Then
 
@@ -612,6 +634,19 @@ Public Class frmCase
     End Sub
 
     Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
+
+        If Me.bModified Then
+
+            If MessageBox.Show("File has been changed, would you like to save it first?", "File Not Saved", MessageBoxButtons.YesNo) = DialogResult.Yes Then
+
+                Me.MenuItem3_Click(sender, e)
+
+                ' Still modified if the user cancelled the Save As dialog.
+                If Me.bModified Then Exit Sub
+
+            End If
+
+        End If
 
         ' "NEW" marks a document with no file yet. bModified is set so closing asks to save it.
         Me.strActiveFile = "NEW"
@@ -674,7 +709,7 @@ Public Class frmCase
 
                 ' Closing is cancelled when the user agreed to save but then cancelled the Save As
                 ' dialog.
-                If Me.strActiveFile = "" Or Me.strActiveFile = "NEW" Then
+                If Me.bModified Then
                     e.Cancel = True
                 End If
 
@@ -696,12 +731,16 @@ Public Class frmCase
         srSource = New StreamReader(File.OpenRead(strFileName))
 
         ' Example: "C:\TEMP\TMP1A.TMP" becomes "C:\TEMP\TMP1A.XML". The whole path is upper-cased.
-        ' GetTempFileName creates the .TMP file, so the loop only checks that the .XML name is
-        ' free.
-        tmpFileName = Path.GetTempFileName().ToUpper.Replace(".TMP", ".XML")
+        ' GetTempFileName creates the .TMP file, which is deleted at once since only its name is
+        ' used, so the loop only checks that the .XML name is free.
+        tmpFileName = Path.GetTempFileName()
+        File.Delete(tmpFileName)
+        tmpFileName = tmpFileName.ToUpper.Replace(".TMP", ".XML")
 
         Do While (System.IO.File.Exists(tmpFileName))
-            tmpFileName = Path.GetTempFileName().ToUpper.Replace(".TMP", ".XML")
+            tmpFileName = Path.GetTempFileName()
+            File.Delete(tmpFileName)
+            tmpFileName = tmpFileName.ToUpper.Replace(".TMP", ".XML")
         Loop
 
         swReport = File.AppendText(tmpFileName)
@@ -743,15 +782,19 @@ Public Class frmCase
                 oInfo.Verb = "open"
                 oInfo.WindowStyle = ProcessWindowStyle.Normal
 
-                If oCheckVer.PrimaryDownloadURL <> "" Then
+                ' The address comes from a file read over plain HTTP, so only a web address is handed
+                ' to the shell.
+                Dim oUri As Uri = Nothing
 
-                    oInfo.FileName = oCheckVer.PrimaryDownloadURL
+                If Uri.TryCreate(oCheckVer.PrimaryDownloadURL, UriKind.Absolute, oUri) AndAlso (oUri.Scheme = Uri.UriSchemeHttp Or oUri.Scheme = Uri.UriSchemeHttps) Then
+
+                    oInfo.FileName = oUri.AbsoluteUri
 
                 End If
 
                 oInfo.UseShellExecute = True
 
-                Process.Start(oInfo)
+                If oInfo.FileName <> "" Then Process.Start(oInfo)
 
             End If
 
@@ -1253,7 +1296,7 @@ Public Class frmCase
         Me.ofdImport.Filter = "VB Files (*.vb;*.vbp;*.asp;*.vbs)|*.vb;*.vbp;*.asp;*.vbs|C#/CPP Files (*.cs;*.cpp)|*.cs;*.cpp|PHP Files (*.php;*.inc)|*.php;*.inc|FoxPro Files (*.prg)|*.prg|Java Files (*.java;*.js)|*.java;*.js|Script Files (*.awk;*.sh;*.pl)|*.awk;*.sh;*.pl"
         Me.ofdImport.Multiselect = False
 
-        Me.ofdImport.ShowDialog()
+        If Me.ofdImport.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         oScanCode = New clsScanCode
 
@@ -1302,6 +1345,16 @@ Public Class frmCase
         End Select
 
         If iNumCases > 0 Then
+
+            If Me.bEntryChanged And Me.lvCases.Items.Count > 0 Then
+
+                If MessageBox.Show("Entry has changed, save changes?", "Save Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+
+                    Me.btnSave_Click(sender, e)
+
+                End If
+
+            End If
 
             oVal = oScanCode.CaseList.GetEnumerator()
 

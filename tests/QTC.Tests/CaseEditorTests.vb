@@ -51,9 +51,14 @@ Public Class CaseEditorTests
     End Sub
 
     <Fact>
-    Public Sub FileNewGivesABlankDocument()
-        Dim oForm As QTC.frmCase = ShowNewDocument(0)
+    Public Sub FileNewGivesABlankDocumentOnceTheChangesAreSavedOrDropped()
+        Dim oForm As QTC.frmCase = ShowNewDocument(1)
+        Using New DialogAnswers(DialogAnswers.Click("Yes"), DialogAnswers.Click("Cancel"))
+            oForm.MenuItem13.PerformClick()
+        End Using
+        Assert.Equal(1, oForm.lvCases.Items.Count)
 
+        Assert.Equal({"File Not Saved"}, DialogAnswers.Captured(AddressOf oForm.MenuItem13.PerformClick, DialogAnswers.Click("No")))
         Assert.Equal("QTC - NEW", oForm.Text)
         Assert.Empty(Listed(oForm))
         Assert.False(oForm.tabEntry.Enabled)
@@ -112,7 +117,7 @@ Public Class CaseEditorTests
     End Sub
 
     <Fact>
-    Public Sub PickingAnotherCaseAsksToSaveAnEditedEntry()
+    Public Sub PickingAnotherCaseOrAddingOneAsksToSaveAnEditedEntry()
         Dim oForm As QTC.frmCase = ShowNewDocument(2)
 
         oForm.rtDesc.Text = "kept"
@@ -123,10 +128,14 @@ Public Class CaseEditorTests
         oForm.lvCases.Items(0).Selected = True
 
         Assert.Equal("kept", oForm.rtDesc.Text)
+
+        oForm.txtShortDesc.Text = "Edited"
+        Assert.Equal({"Save Confirmation"}, DialogAnswers.Captured(AddressOf oForm.btnNew.PerformClick, DialogAnswers.Click("Yes")))
+        Assert.Equal("TC00000 :: Edited", oForm.lvCases.Items(0).Text)
     End Sub
 
     <Fact>
-    Public Sub SaveAsWritesAFileThatOpenReadsBack()
+    Public Sub SaveAsWritesAFileThatOpenReadsBackAndACancelledDialogChangesNothing()
         Dim strFile As String = Path.Combine(strFolder, "cases.xml")
         Dim oForm As QTC.frmCase = ShowNewDocument(2)
 
@@ -137,12 +146,23 @@ Public Class CaseEditorTests
         oForm.txtShortDesc.Text = "Renamed"
         oForm.btnSave.PerformClick()
         oForm.MenuItem3.PerformClick()
+        oForm.MenuItem13.PerformClick()
+        oForm.btnNew.PerformClick()
+        Using New DialogAnswers(DialogAnswers.Click("Cancel"))
+            oForm.MenuItem4.PerformClick()
+        End Using
 
         Dim oOther As QTC.frmCase = ShowEditor()
         Using New DialogAnswers(DialogAnswers.ChooseFile(strFile))
             oOther.MenuItem2.PerformClick()
         End Using
         Assert.Equal({"TC00000 :: Renamed", "TC00001 :: New Case"}, Listed(oOther))
+
+        oOther.btnNew.PerformClick()
+        Using New DialogAnswers(DialogAnswers.Click("No"), DialogAnswers.Click("Cancel"))
+            oOther.MenuItem2.PerformClick()
+        End Using
+        Assert.Equal(3, oOther.lvCases.Items.Count)
     End Sub
 
     <Fact>
@@ -168,6 +188,15 @@ Public Class CaseEditorTests
     <Fact>
     Public Sub ClosingAChangedDocumentAsksToSave()
         Dim oForm As QTC.frmCase = ShowNewDocument(1)
+        Using New DialogAnswers(DialogAnswers.ChooseFile(Path.Combine(strFolder, "closing.xml")))
+            oForm.MenuItem4.PerformClick()
+        End Using
+        oForm.btnNew.PerformClick()
+
+        Using New DialogAnswers(DialogAnswers.Click("Yes"), DialogAnswers.Click("Cancel"))
+            oForm.MenuItem6.PerformClick()
+        End Using
+        Assert.True(oForm.Visible)
 
         Assert.Equal({"File Not Saved"}, DialogAnswers.Captured(AddressOf oForm.MenuItem6.PerformClick, DialogAnswers.Click("No")))
         Assert.False(oForm.Visible)
@@ -237,6 +266,9 @@ Public Class CaseEditorTests
 
         Assert.Equal("QTC - " & strFile, oRestarted.Text)
         Assert.Equal({"TC00000 :: New Case"}, Listed(oRestarted))
+
+        File.Delete(strFile)
+        Assert.Equal("QTC", ShowEditor().Text)
     End Sub
 
     <Fact>
@@ -302,6 +334,9 @@ Public Class CaseEditorTests
 
         oForm.MenuItem13.PerformClick()
         Using New DialogAnswers(DialogAnswers.ChooseFile(strSource))
+            oForm.MenuItem25.PerformClick()
+        End Using
+        Using New DialogAnswers(DialogAnswers.Click("Cancel"))
             oForm.MenuItem25.PerformClick()
         End Using
 
