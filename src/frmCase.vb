@@ -111,15 +111,7 @@ Public Class frmCase
 
     Private Sub btnNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNew.Click
 
-        If Me.bEntryChanged And Me.lvCases.Items.Count > 0 Then
-
-            If MessageBox.Show("Entry has changed, save changes?", "Save Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-
-                Me.btnSave_Click(sender, e)
-
-            End If
-
-        End If
+        Me.AskToSaveEntry(sender, e)
 
         ' AddNewNode saves to the working copy, so LoadFile can rebuild the list from it.
         AddNewNode(Me.strLoadedXML)
@@ -511,6 +503,47 @@ Public Class frmCase
 
     End Sub
 
+    ''' <summary>
+    ''' Asks to save an edited entry before LoadFile clears the fields. With no case listed there is
+    ''' no entry to save.
+    ''' </summary>
+    Private Sub AskToSaveEntry(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        If Me.bEntryChanged And Me.lvCases.Items.Count > 0 Then
+
+            If MessageBox.Show("Entry has changed, save changes?", "Save Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+
+                Me.btnSave_Click(sender, e)
+
+            End If
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Asks to save a changed document before its working copy is replaced. Returns False when the
+    ''' user agreed but then cancelled the Save As dialog, so the caller stops.
+    ''' </summary>
+    Private Function AskToSaveFile(ByVal sender As Object, ByVal e As System.EventArgs) As Boolean
+
+        If Me.bModified Then
+
+            If MessageBox.Show("File has been changed, would you like to save it first?", "File Not Saved", MessageBoxButtons.YesNo) = DialogResult.Yes Then
+
+                Me.MenuItem3_Click(sender, e)
+
+                ' Still modified if the user cancelled the Save As dialog.
+                Return Not Me.bModified
+
+            End If
+
+        End If
+
+        Return True
+
+    End Function
+
     Private Sub MenuItem8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
 
         Dim oForm As New frmConfig
@@ -537,17 +570,7 @@ Public Class frmCase
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        If Me.bModified Then
-
-            If MessageBox.Show("File has been changed, would you like to save it first?", "File Not Saved", MessageBoxButtons.YesNo) = DialogResult.Yes Then
-
-                Me.MenuItem3_Click(sender, e)
-
-                If Me.bModified Then Exit Sub
-
-            End If
-
-        End If
+        If Not Me.AskToSaveFile(sender, e) Then Exit Sub
 
         If Me.ofdMain.ShowDialog() <> DialogResult.OK Then Exit Sub
 
@@ -635,18 +658,7 @@ Public Class frmCase
 
     Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
 
-        If Me.bModified Then
-
-            If MessageBox.Show("File has been changed, would you like to save it first?", "File Not Saved", MessageBoxButtons.YesNo) = DialogResult.Yes Then
-
-                Me.MenuItem3_Click(sender, e)
-
-                ' Still modified if the user cancelled the Save As dialog.
-                If Me.bModified Then Exit Sub
-
-            End If
-
-        End If
+        If Not Me.AskToSaveFile(sender, e) Then Exit Sub
 
         ' "NEW" marks a document with no file yet. bModified is set so closing asks to save it.
         Me.strActiveFile = "NEW"
@@ -1346,15 +1358,7 @@ Public Class frmCase
 
         If iNumCases > 0 Then
 
-            If Me.bEntryChanged And Me.lvCases.Items.Count > 0 Then
-
-                If MessageBox.Show("Entry has changed, save changes?", "Save Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-
-                    Me.btnSave_Click(sender, e)
-
-                End If
-
-            End If
+            Me.AskToSaveEntry(sender, e)
 
             oVal = oScanCode.CaseList.GetEnumerator()
 
