@@ -863,7 +863,7 @@ Public Class frmCase
         Me.bEntryChanged = True
     End Sub
 
-    Private Sub MenuItem17_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
+    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
 
         Try
             Me.objSpell.Text = Me.oLastObject.Text
@@ -900,7 +900,7 @@ Public Class frmCase
 
     End Sub
 
-    Private Sub objSpellReplacedWord(ByVal sender As Object, ByVal e As NetSpell.SpellChecker.ReplaceWordEventArgs) Handles objSpell.ReplacedWord
+    Private Sub objSpell_ReplacedWord(ByVal sender As Object, ByVal e As NetSpell.SpellChecker.ReplaceWordEventArgs) Handles objSpell.ReplacedWord
 
         Dim iStart As Integer
         Dim iLen As Integer
@@ -1128,7 +1128,7 @@ Public Class frmCase
     End Sub
 
     Private Sub MenuItem22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem22.Click
-        MenuItem17_Click_1(sender, e)
+        MenuItem17_Click(sender, e)
     End Sub
 
     Private Sub lvCases_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvCases.SelectedIndexChanged

@@ -84,7 +84,7 @@ Partial Public Class frmConfig
         End If
     End Sub
 
-    Private Sub HScrollBar1_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles hsImage.Scroll
+    Private Sub hsImage_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles hsImage.Scroll
         pbImage.Image = ImageList1.Images(hsImage.Value)
     End Sub
 
