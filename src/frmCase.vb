@@ -87,23 +87,23 @@ Public Class frmCase
     End Sub
 
     Private Sub rtDesc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles rtDesc.KeyPress
-        ' Character 9 is Tab. These boxes accept tabs, so Tab is caught here to move to the next
-        ' page instead of inserting a tab.
-        If Asc(e.KeyChar) = 9 Then
+        ' These boxes accept tabs, so Tab is caught here to move to the next page instead of
+        ' inserting a tab.
+        If e.KeyChar = ControlChars.Tab Then
             Me.tabEntry.SelectedIndex = 1
             e.Handled = True
         End If
     End Sub
 
     Private Sub rtDesired_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles rtDesired.KeyPress
-        If Asc(e.KeyChar) = 9 Then
+        If e.KeyChar = ControlChars.Tab Then
             Me.tabEntry.SelectedIndex = 2
             e.Handled = True
         End If
     End Sub
 
     Private Sub rtHistory_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles rtHistory.KeyPress
-        If Asc(e.KeyChar) = 9 Then
+        If e.KeyChar = ControlChars.Tab Then
             Me.btnSave.Select()
             e.Handled = True
         End If
@@ -155,7 +155,7 @@ Public Class frmCase
         While Not bFound
             ' Overwrites the shared xmlCurrentNode field, which other handlers also use as
             ' scratch.
-            Me.xmlCurrentNode = Me.xmlCaseDoc.SelectSingleNode("/CASES/TESTCASE[@ID=" & Chr(34) & Me.clsConfig.CasePrefix & i.ToString.Trim.PadLeft(5, "0") & Chr(34) & "]/*")
+            Me.xmlCurrentNode = Me.xmlCaseDoc.SelectSingleNode("/CASES/TESTCASE[@ID=" & ControlChars.Quote & Me.clsConfig.CasePrefix & i.ToString.Trim.PadLeft(5, "0") & ControlChars.Quote & "]/*")
 
             If Me.xmlCurrentNode Is Nothing Then
                 bFound = True
@@ -306,7 +306,7 @@ Public Class frmCase
         ' lvCases_SelectedIndexChanged, the selection has already moved to the next case.
         strNodeList = Split(Me.lvCases.Items(Me.iCurrentEntry).Text, " :: ")
 
-        Me.xmlCases = Me.xmlCaseDoc.SelectNodes("/CASES/TESTCASE[@ID=" & Chr(34) & strNodeList(0) & Chr(34) & "]" & "/*")
+        Me.xmlCases = Me.xmlCaseDoc.SelectNodes("/CASES/TESTCASE[@ID=" & ControlChars.Quote & strNodeList(0) & ControlChars.Quote & "]" & "/*")
         ' The ID and name live on the parent TESTCASE element. Item(0) needs the case to have at
         ' least one child element.
         Me.xmlCases.Item(0).ParentNode.Attributes.GetNamedItem("ID").Value = Me.txtCase.Text.Trim
@@ -322,37 +322,37 @@ Public Class frmCase
 
                     ' RichTextBox separates lines with LF only. Each LF is stored as "<BR>", and
                     ' loading turns "<BR>" back into CRLF.
-                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtDesc.Text.Replace(Chr(10), "<BR>") & "]]>"
+                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtDesc.Text.Replace(ControlChars.Lf, "<BR>") & "]]>"
 
                 Case "FUNCTIONTEST"
 
-                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtFunction.Text.Replace(Chr(10), "<BR>") & "]]>"
+                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtFunction.Text.Replace(ControlChars.Lf, "<BR>") & "]]>"
 
                 Case "ENVIRONMENT"
 
-                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtEnvironment.Text.Replace(Chr(10), "<BR>") & "]]>"
+                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtEnvironment.Text.Replace(ControlChars.Lf, "<BR>") & "]]>"
 
                 Case "DESIREDRESULTS"
 
-                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtDesired.Text.Replace(Chr(10), "<BR>") & "]]>"
+                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtDesired.Text.Replace(ControlChars.Lf, "<BR>") & "]]>"
 
                 Case "TESTSETUP"
 
-                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtTesting.Text.Replace(Chr(10), "<BR>") & "]]>"
+                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtTesting.Text.Replace(ControlChars.Lf, "<BR>") & "]]>"
 
                 Case "TESTEXECUTION"
 
-                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtExecution.Text.Replace(Chr(10), "<BR>") & "]]>"
+                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtExecution.Text.Replace(ControlChars.Lf, "<BR>") & "]]>"
 
                 Case "TESTRESULT"
 
-                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.cmbTestList.Text.Replace(Chr(10), "<BR>") & "]]>"
+                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.cmbTestList.Text.Replace(ControlChars.Lf, "<BR>") & "]]>"
 
                     ' TestingValues maps a result text to an icon index. A result not in it gets
                     ' IconDefault.
-                    If Me.clsConfig.TestingValues.ContainsKey(Me.cmbTestList.Text.Replace(Chr(10), "<BR>")) Then
+                    If Me.clsConfig.TestingValues.ContainsKey(Me.cmbTestList.Text.Replace(ControlChars.Lf, "<BR>")) Then
 
-                        i = CInt(Me.clsConfig.TestingValues.Item(Me.cmbTestList.Text.Replace(Chr(10), "<BR>")))
+                        i = CInt(Me.clsConfig.TestingValues.Item(Me.cmbTestList.Text.Replace(ControlChars.Lf, "<BR>")))
 
                     Else
 
@@ -378,11 +378,11 @@ Public Class frmCase
 
                 Case "HISTORY"
 
-                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtHistory.Text.Replace(Chr(10), "<BR>") & "]]>"
+                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.rtHistory.Text.Replace(ControlChars.Lf, "<BR>") & "]]>"
 
                 Case "OWNER"
 
-                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.txtOwner.Text.Replace(Chr(10), "<BR>") & "]]>"
+                    Me.xmlCurrentNode.InnerXml = "<![CDATA[" & Me.txtOwner.Text.Replace(ControlChars.Lf, "<BR>") & "]]>"
 
             End Select
 
@@ -454,7 +454,7 @@ Public Class frmCase
 
         End If
 
-        If MessageBox.Show("Are you sure you want to remove this test case?" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "This can not be undone!", "Confirm Test Case Deletion", MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+        If MessageBox.Show("Are you sure you want to remove this test case?" & ControlChars.CrLf & ControlChars.CrLf & "This can not be undone!", "Confirm Test Case Deletion", MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
 
             Me.bModified = True
             Me.Text = "QTC - *" & Me.strActiveFile
@@ -462,7 +462,7 @@ Public Class frmCase
             ' Deletes the case at iCurrentEntry, the one whose fields are shown.
             strNodeList = Split(Me.lvCases.Items(Me.iCurrentEntry).Text, " :: ")
 
-            Me.xmlCurrentNode = Me.xmlCaseDoc.SelectSingleNode("/CASES/TESTCASE[@ID=" & Chr(34) & strNodeList(0) & Chr(34) & "]")
+            Me.xmlCurrentNode = Me.xmlCaseDoc.SelectSingleNode("/CASES/TESTCASE[@ID=" & ControlChars.Quote & strNodeList(0) & ControlChars.Quote & "]")
 
             Me.xmlCurrentNode.ParentNode.RemoveChild(Me.xmlCurrentNode)
 
@@ -812,7 +812,7 @@ Public Class frmCase
 
         Else
 
-            MessageBox.Show("You seem to be running the latest version.  " & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Current Version: " & oCheckVer.ListedVersion & ", Your Version: " & Application.ProductVersion, "No New Update Available")
+            MessageBox.Show("You seem to be running the latest version.  " & ControlChars.CrLf & ControlChars.CrLf & "Current Version: " & oCheckVer.ListedVersion & ", Your Version: " & Application.ProductVersion, "No New Update Available")
 
         End If
 
@@ -1093,7 +1093,7 @@ Public Class frmCase
 
         strSignature = GetLoginSignature()
 
-        Me.oLastObject.Text = strSignature & Chr(13) & Chr(10) & Me.oLastObject.Text
+        Me.oLastObject.Text = strSignature & ControlChars.CrLf & Me.oLastObject.Text
 
         ' The caret ends right after the signature on the new first line.
         Me.oLastObject.SelectionStart = Len(strSignature)
@@ -1106,7 +1106,7 @@ Public Class frmCase
 
         strSignature = GetLoginSignature()
 
-        Me.oLastObject.Text = Me.oLastObject.Text & Chr(13) & Chr(10) & strSignature
+        Me.oLastObject.Text = Me.oLastObject.Text & ControlChars.CrLf & strSignature
 
         Me.oLastObject.SelectionStart = Me.oLastObject.text.length
 
@@ -1121,7 +1121,7 @@ Public Class frmCase
 
         iLoc = Me.oLastObject.SelectionStart
 
-        Me.oLastObject.Text = Me.oLastObject.Text.substring(0, iLoc) & Chr(13) & Chr(10) & strSignature & Me.oLastObject.Text.substring(iLoc)
+        Me.oLastObject.Text = Me.oLastObject.Text.substring(0, iLoc) & ControlChars.CrLf & strSignature & Me.oLastObject.Text.substring(iLoc)
 
         Me.oLastObject.SelectionStart = iLoc + Len(strSignature)
 
@@ -1169,7 +1169,7 @@ Public Class frmCase
         ' Item 0 is the ID and item 1 the name, as written by LoadFile.
         strNodeList = Split(Me.lvCases.Items(Me.lvCases.SelectedItems(0).Index).Text, " :: ")
 
-        Me.xmlCases = Me.xmlCaseDoc.SelectNodes("/CASES/TESTCASE[@ID=" & Chr(34) & strNodeList(0) & Chr(34) & "]" & "/*")
+        Me.xmlCases = Me.xmlCaseDoc.SelectNodes("/CASES/TESTCASE[@ID=" & ControlChars.Quote & strNodeList(0) & ControlChars.Quote & "]" & "/*")
 
         Me.ClearInputFields()
 
@@ -1190,39 +1190,39 @@ Public Class frmCase
 
                     Case "DESCRIPTION"
 
-                        Me.rtDesc.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", Chr(13) & Chr(10))
+                        Me.rtDesc.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", ControlChars.CrLf)
 
                     Case "FUNCTIONTEST"
 
-                        Me.rtFunction.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", Chr(13) & Chr(10))
+                        Me.rtFunction.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", ControlChars.CrLf)
 
                     Case "ENVIRONMENT"
 
-                        Me.rtEnvironment.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", Chr(13) & Chr(10))
+                        Me.rtEnvironment.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", ControlChars.CrLf)
 
                     Case "DESIREDRESULTS"
 
-                        Me.rtDesired.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", Chr(13) & Chr(10))
+                        Me.rtDesired.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", ControlChars.CrLf)
 
                     Case "TESTSETUP"
 
-                        Me.rtTesting.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", Chr(13) & Chr(10))
+                        Me.rtTesting.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", ControlChars.CrLf)
 
                     Case "TESTEXECUTION"
 
-                        Me.rtExecution.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", Chr(13) & Chr(10))
+                        Me.rtExecution.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", ControlChars.CrLf)
 
                     Case "TESTRESULT"
 
-                        Me.cmbTestList.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", Chr(13) & Chr(10))
+                        Me.cmbTestList.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", ControlChars.CrLf)
 
                     Case "HISTORY"
 
-                        Me.rtHistory.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", Chr(13) & Chr(10))
+                        Me.rtHistory.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", ControlChars.CrLf)
 
                     Case "OWNER"
 
-                        Me.txtOwner.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", Chr(13) & Chr(10))
+                        Me.txtOwner.Text = Me.xmlCurrentNode.InnerText.Replace("<BR>", ControlChars.CrLf)
 
                 End Select
 
