@@ -286,7 +286,6 @@ Public Class frmCase
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
 
-        Dim strNode As String
         Dim i As Integer
         Dim oException As Exception
         Dim oException2 As Exception
@@ -314,9 +313,7 @@ Public Class frmCase
 
         For Each Me.xmlCurrentNode In Me.xmlCases
 
-            strNode = Me.xmlCurrentNode.Name
-
-            Select Case strNode
+            Select Case Me.xmlCurrentNode.Name
 
                 Case "DESCRIPTION"
 
@@ -1134,7 +1131,6 @@ Public Class frmCase
     Private Sub lvCases_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvCases.SelectedIndexChanged
 
         Dim strNodeList As String()
-        Dim strNode As String
 
         If Me.lvCases.SelectedItems.Count = 0 Then Exit Sub
 
@@ -1184,9 +1180,7 @@ Public Class frmCase
 
             For Each Me.xmlCurrentNode In Me.xmlCases
 
-                strNode = Me.xmlCurrentNode.Name
-
-                Select Case strNode
+                Select Case Me.xmlCurrentNode.Name
 
                     Case "DESCRIPTION"
 
